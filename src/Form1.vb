@@ -1,0 +1,81 @@
+Option Compare Text
+
+Public Class Form1
+    Dim dataAry(600000, 7) As Long
+    Dim dataNo As Long
+    Dim Mave() As Double
+
+    Delegate Sub DataDelegate(ByVal sdata As String)
+
+    Private Sub PrintData(sdata As String)
+
+        Dim sp As String = ","
+        Dim i As Integer
+        Dim ts As String
+
+        Timer1.Interval = 1
+        Timer1.Enabled = True
+
+
+        ' TextBox2 still shows the count from before this line.
+        ts = sdata & ":" & TextBox2.Text
+        ListBox1.Items.Add(ts)
+
+        Dim a() As String = Split(sdata, sp)
+
+        Dim ma As Integer = 7
+        ReDim Mave(ma)
+
+        If a.Length = 7 Then
+
+            ' Counting up before storing leaves row 0 unused, so data fills rows 1 to dataNo.
+            dataNo += 1
+            For i = 0 To a.Length - 1
+                dataAry(dataNo, i) = CInt(a(i))
+                TextBox2.Text = dataNo
+                TextBox3.Text = a.Length
+                TextBox4.Text = a(0)
+                TextBox5.Text = a(1)
+                TextBox6.Text = a(2)
+                TextBox7.Text = a(3)
+                TextBox8.Text = a(4)
+                TextBox9.Text = a(5)
+                TextBox10.Text = a(6)
+                ' Past 100 rows, the ten-row window lies wholly inside filled rows.
+                If dataNo > 100 Then
+                    Mave = MovAve(dataAry, 7, 10, CInt(dataNo))
+                End If
+            Next
+        End If
+
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        SerialPort1.PortName = TextBox1.Text
+        SerialPort1.Open()
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        If (SerialPort1.IsOpen) Then
+            SerialPort1.Close()
+        End If
+
+    End Sub
+
+    Private Sub SerialPort1_DataReceived(sender As Object, e As IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
+
+        Dim rd As String = " "
+        '受信データ
+        Try
+            rd = SerialPort1.ReadLine
+        Catch ex As Exception
+            rd = ex.Message
+        End Try
+        '呼び出し
+        Dim dd As New DataDelegate(AddressOf PrintData)
+        ' Serial events run on a worker thread, so the line, or a read error's message, is passed
+        ' to the UI thread before any control is touched.
+        Invoke(dd, rd)
+
+    End Sub
+End Class
