@@ -1,5 +1,3 @@
-Imports Xunit
-
 Public Class Stat00Tests
     <Fact>
     Public Sub MovAveAveragesOnlyTheLastMaRowsOfEachColumn()
