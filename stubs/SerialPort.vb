@@ -57,10 +57,11 @@ Namespace Global.System.IO.Ports
 
         ' The line up to "\n", the real port's default NewLine, read further while none is complete.
         Public Function ReadLine() As String
-            Do While received.IndexOf(vbLf) < 0
-                ReadMore()
-            Loop
             Dim i As Integer = received.IndexOf(vbLf)
+            Do While i < 0
+                ReadMore()
+                i = received.IndexOf(vbLf)
+            Loop
             ReadLine = received.Substring(0, i)
             received = received.Substring(i + 1)
         End Function
