@@ -3,6 +3,7 @@ Option Compare Text
 Public Class Form1
     Dim dataAry(600000, 7) As Long
     Dim dataNo As Long
+    Dim dataRow As Long
     Dim Mave() As Double
 
     Delegate Sub DataDelegate(ByVal sdata As String)
@@ -28,10 +29,16 @@ Public Class Form1
 
         If a.Length = 7 Then
 
-            ' Counting up before storing leaves row 0 unused, so data fills rows 1 to dataNo.
+            ' Counting up before storing leaves row 0 unused, so data fills rows 1 to dataRow.
             dataNo += 1
+            dataRow += 1
+            If dataRow > UBound(dataAry, 1) Then
+                ' Full: the last nine rows (eight values each) move to rows 1 to 9, and this one is stored as row 10.
+                Array.Copy(dataAry, (dataRow - 9) * 8, dataAry, 8, 9 * 8)
+                dataRow = 10
+            End If
             For i = 0 To a.Length - 1
-                dataAry(dataNo, i) = CInt(a(i))
+                dataAry(dataRow, i) = CInt(a(i))
                 TextBox2.Text = dataNo
                 TextBox3.Text = a.Length
                 TextBox4.Text = a(0)
@@ -43,7 +50,7 @@ Public Class Form1
                 TextBox10.Text = a(6)
                 ' Past 100 rows, the ten-row window lies wholly inside filled rows.
                 If dataNo > 100 Then
-                    Mave = MovAve(dataAry, 7, 10, CInt(dataNo))
+                    Mave = MovAve(dataAry, 7, 10, CInt(dataRow))
                 End If
             Next
         End If
@@ -51,8 +58,12 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        SerialPort1.PortName = TextBox1.Text
-        SerialPort1.Open()
+        Try
+            SerialPort1.PortName = TextBox1.Text
+            SerialPort1.Open()
+        Catch ex As Exception
+            ListBox1.Items.Add(ex.Message)
+        End Try
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -74,8 +85,8 @@ Public Class Form1
         '呼び出し
         Dim dd As New DataDelegate(AddressOf PrintData)
         ' Serial events run on a worker thread, so the line, or a read error's message, is passed
-        ' to the UI thread before any control is touched.
-        Invoke(dd, rd)
+        ' to the UI thread before any control is touched; without waiting, as STOP waits for this handler.
+        BeginInvoke(dd, rd)
 
     End Sub
 End Class

@@ -36,7 +36,8 @@ Namespace Global.System.IO.Ports
         Private Shared Function tcflush(fd As Integer, queue As Integer) As Integer
         End Function
 
-        ' Each time bytes arrive, the handler runs on this thread, as the real port's runs off the UI thread.
+        ' Each time bytes arrive, the handler runs on this thread, as the real port's runs off the UI thread;
+        ' as with the real port, Close waits for a running handler to return.
         Private Sub Receive()
             Do
                 Try
@@ -44,7 +45,9 @@ Namespace Global.System.IO.Ports
                 Catch
                     Return ' Close ended the reader, or the port went away: nothing more is received.
                 End Try
-                RaiseEvent DataReceived(Me, Nothing)
+                SyncLock Me
+                    RaiseEvent DataReceived(Me, Nothing)
+                End SyncLock
             Loop
         End Sub
 
@@ -68,9 +71,11 @@ Namespace Global.System.IO.Ports
 
         Public Sub Close()
             If Not IsOpen Then Return
-            reader.Abort()
-            stream.Close()
-            stream = Nothing
+            SyncLock Me
+                reader.Abort()
+                stream.Close()
+                stream = Nothing
+            End SyncLock
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)

@@ -18,13 +18,13 @@ Public Class Form1Tests
                             form = New Form1()
                             AddHandler form.Shown, Sub() shown.Set()
                             Application.Run(form)
-                        End Sub)
+                        End Sub) With {.IsBackground = True} ' a hung form fails its test and ends with the run
         ui.Start()
         Assert.True(shown.Wait(10000))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If ui.IsAlive Then OnUi(Sub() form.Close())
+        If ui.IsAlive Then form.BeginInvoke(New Action(Sub() form.Close()))
         Assert.True(ui.Join(10000))
         device.Close()
         socat.Kill()
@@ -121,9 +121,46 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub StartWithComNoEmptyFails()
-        Dim thrown As Exception = Record.Exception(Sub() Start(""))
-        Assert.IsAssignableFrom(Of ArgumentException)(thrown.GetBaseException())
+    Public Sub StopWhileALineIsHandedOnClosesThePortAndKeepsTheLine()
+        Start(link & "-app")
+        Dim stopped As Task = Task.Run(Sub() OnUi(Sub()
+                                                     Write("1,2,3,4,5,6,7")
+                                                     Thread.Sleep(500) ' the line's handler now waits for this thread
+                                                     form.Button2.PerformClick()
+                                                 End Sub))
+        Assert.True(stopped.Wait(5000), "STOP hung")
         Assert.False(OnUi(Function() form.SerialPort1.IsOpen))
+        WaitUntil(Function() OnUi(Function() form.ListBox1.Items.Count) = 1)
+        Assert.Equal("1,2,3,4,5,6,7:0", Listed())
+    End Sub
+
+    <Fact>
+    Public Sub StartOnAMissingPortOrTwiceListsTheErrorAndGoesOn()
+        Start("")
+        Start(link & "-missing")
+        Assert.Equal(2, OnUi(Function() form.ListBox1.Items.Count))
+        Assert.False(OnUi(Function() form.SerialPort1.IsOpen))
+
+        Start(link & "-app")
+        Start(link & "-app")
+        Assert.Equal(3, OnUi(Function() form.ListBox1.Items.Count))
+        Send("1,2,3,4,5,6,7")
+        Assert.Equal("1,2,3,4,5,6,7:0", Listed())
+    End Sub
+
+    <Fact>
+    Public Sub RowsBeyondTheArrayKeepTheCountAndTheMovingAverage()
+        OnUi(Sub() GetType(Form1).GetField("dataAry", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, New Long(120, 7) {}))
+        Start(link & "-app")
+        For row As Integer = 1 To 125
+            Dim values As Integer() = {row, 2 * row, 3 * row, 4 * row, 5 * row, 6 * row, 7 * row}
+            Send(String.Join(",", values))
+        Next
+
+        Assert.Equal("125", OnUi(Function() form.TextBox2.Text))
+        Dim mave() As Double = OnUi(Function() CType(GetType(Form1).GetField("Mave", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Double()))
+        For column As Integer = 1 To 7
+            Assert.Equal(120.5 * column, mave(column - 1))
+        Next
     End Sub
 End Class
