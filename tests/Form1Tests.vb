@@ -25,9 +25,10 @@ Public Class Form1Tests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If ui.IsAlive Then form.BeginInvoke(New Action(Sub() form.Close()))
-        Assert.True(ui.Join(10000))
+        Dim ended As Boolean = ui.Join(10000)
         device.Close()
         socat.Kill()
+        Assert.True(ended)
     End Sub
 
     Private Function OnUi(Of T)(read As Func(Of T)) As T
@@ -70,6 +71,15 @@ Public Class Form1Tests
         Return OnUi(Function() CStr(form.ListBox1.Items(form.ListBox1.Items.Count - 1)))
     End Function
 
+    ' Sends rows 1 to count, row r being r, 2r, ... 7r, and returns the form's Mave after them.
+    Private Function MaveAfterRows(count As Integer) As Double()
+        For row As Integer = 1 To count
+            Dim values As Integer() = {row, 2 * row, 3 * row, 4 * row, 5 * row, 6 * row, 7 * row}
+            Send(String.Join(",", values))
+        Next
+        Return OnUi(Function() CType(GetType(Form1).GetField("Mave", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Double()))
+    End Function
+
     <Fact>
     Public Sub StartListsAndShowsASevenFieldLine()
         Start(link & "-app")
@@ -94,12 +104,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub MovingAverageOfRows96To105After105Rows()
         Start(link & "-app")
-        For row As Integer = 1 To 105
-            Dim values As Integer() = {row, 2 * row, 3 * row, 4 * row, 5 * row, 6 * row, 7 * row}
-            Send(String.Join(",", values))
-        Next
-
-        Dim mave() As Double = OnUi(Function() CType(GetType(Form1).GetField("Mave", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Double()))
+        Dim mave() As Double = MaveAfterRows(105)
         For column As Integer = 1 To 7
             Assert.Equal(100.5 * column, mave(column - 1))
         Next
@@ -152,13 +157,9 @@ Public Class Form1Tests
     Public Sub RowsBeyondTheArrayKeepTheCountAndTheMovingAverage()
         OnUi(Sub() GetType(Form1).GetField("dataAry", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, New Long(120, 7) {}))
         Start(link & "-app")
-        For row As Integer = 1 To 125
-            Dim values As Integer() = {row, 2 * row, 3 * row, 4 * row, 5 * row, 6 * row, 7 * row}
-            Send(String.Join(",", values))
-        Next
+        Dim mave() As Double = MaveAfterRows(125)
 
         Assert.Equal("125", OnUi(Function() form.TextBox2.Text))
-        Dim mave() As Double = OnUi(Function() CType(GetType(Form1).GetField("Mave", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Double()))
         For column As Integer = 1 To 7
             Assert.Equal(120.5 * column, mave(column - 1))
         Next
