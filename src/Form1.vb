@@ -10,22 +10,18 @@ Public Class Form1
 
     Private Sub PrintData(sdata As String)
 
-        Dim sp As String = ","
         Dim i As Integer
-        Dim ts As String
 
         Timer1.Interval = 1
         Timer1.Enabled = True
 
 
         ' TextBox2 still shows the count from before this line.
-        ts = sdata & ":" & TextBox2.Text
-        ListBox1.Items.Add(ts)
+        ListBox1.Items.Add(sdata & ":" & TextBox2.Text)
 
-        Dim a() As String = Split(sdata, sp)
+        Dim a() As String = Split(sdata, ",")
 
-        Dim ma As Integer = 7
-        ReDim Mave(ma)
+        ReDim Mave(7)
 
         If a.Length = 7 Then
 
