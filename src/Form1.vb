@@ -3,7 +3,7 @@ Option Compare Text
 Public Class Form1
     Dim dataAry(600000, 7) As Long
     Dim dataNo As Long
-    Dim dataRow As Long
+    Dim dataRow As Integer
     Dim Mave() As Double
 
     Delegate Sub DataDelegate(ByVal sdata As String)
@@ -46,7 +46,7 @@ Public Class Form1
                 TextBox10.Text = a(6)
                 ' Past 100 rows, the ten-row window lies wholly inside filled rows.
                 If dataNo > 100 Then
-                    Mave = MovAve(dataAry, 7, 10, CInt(dataRow))
+                    Mave = MovAve(dataAry, 7, 10, dataRow)
                 End If
             Next
         End If
