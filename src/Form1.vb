@@ -19,11 +19,11 @@ Public Class Form1
         ' TextBox2 still shows the count from before this line.
         ListBox1.Items.Add(sdata & ":" & TextBox2.Text)
 
-        Dim a() As String = Split(sdata, ",")
+        Dim fields() As String = Split(sdata, ",")
 
         ReDim Mave(7)
 
-        If a.Length = 7 Then
+        If fields.Length = 7 Then
 
             ' Counting up before storing leaves row 0 unused, so data fills rows 1 to dataRow.
             dataNo += 1
@@ -33,17 +33,17 @@ Public Class Form1
                 Array.Copy(dataAry, (dataRow - 9) * 8, dataAry, 8, 9 * 8)
                 dataRow = 10
             End If
-            For i = 0 To a.Length - 1
-                dataAry(dataRow, i) = CInt(a(i))
+            For i = 0 To fields.Length - 1
+                dataAry(dataRow, i) = CInt(fields(i))
                 TextBox2.Text = dataNo
-                TextBox3.Text = a.Length
-                TextBox4.Text = a(0)
-                TextBox5.Text = a(1)
-                TextBox6.Text = a(2)
-                TextBox7.Text = a(3)
-                TextBox8.Text = a(4)
-                TextBox9.Text = a(5)
-                TextBox10.Text = a(6)
+                TextBox3.Text = fields.Length
+                TextBox4.Text = fields(0)
+                TextBox5.Text = fields(1)
+                TextBox6.Text = fields(2)
+                TextBox7.Text = fields(3)
+                TextBox8.Text = fields(4)
+                TextBox9.Text = fields(5)
+                TextBox10.Text = fields(6)
                 ' Past 100 rows, the ten-row window lies wholly inside filled rows.
                 If dataNo > 100 Then
                     Mave = MovAve(dataAry, 7, 10, dataRow)
